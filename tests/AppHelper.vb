@@ -1,0 +1,67 @@
+Imports WindowsApplication1
+
+''' <summary>
+''' Starts Form1 as the program does (My.Forms, shown, Load run) in the program's folder, pumps
+''' its events and answers its modal dialogs.
+''' </summary>
+Module AppHelper
+    Public ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
+
+    Public Function StartForm1(Optional language As Integer = 0) As Form1
+        Environment.CurrentDirectory = Folder
+        WindowsApplication1.My.Settings.language = language
+        With WindowsApplication1.My.MyProject.Forms
+            .Form2 = Nothing
+            .Form3 = Nothing
+            .Form1 = Nothing
+            .Form1.Show()
+            Pump()
+            Return .Form1
+        End With
+    End Function
+
+    Public Sub Pump(Optional ms As Integer = 100)
+        Dim until = DateTime.Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        Loop While DateTime.Now < until
+    End Sub
+
+    ''' <summary>Pumps until the condition holds or the time is up.</summary>
+    Public Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
+        Dim until = DateTime.Now.AddMilliseconds(ms)
+        Do Until condition()
+            If DateTime.Now > until Then Return False
+            Pump(20)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Runs action; each modal dialog it opens is handed to answer (or closed) and the texts of
+    ''' the dialogs are returned.
+    ''' </summary>
+    Public Function Dialogs(action As Action, Optional answer As Action(Of Form) = Nothing) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim known As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If known.Contains(f) OrElse Not f.Visible Then Continue For
+                                   known.Add(f)
+                                   seen.Add(f.Text + ": " + String.Join(" ", AllTexts(f)))
+                                   If answer Is Nothing Then f.Close() Else answer(f)
+                               Next
+                           End Sub
+        t.Start()
+        action()
+        Pump(300)
+        t.Stop()
+        Return seen
+    End Function
+
+    Public Function AllTexts(c As Control) As IEnumerable(Of String)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x.Text}.Concat(AllTexts(x)))
+    End Function
+End Module
