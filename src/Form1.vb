@@ -1261,7 +1261,7 @@ Public Class Form1
     ''' </summary>
     Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
         If ListBox1.Items.Count > 0 And ListBox1.SelectedIndex > -1 Then
-            PictureBox2.Load(Label6.Text + "\" + ListBox1.SelectedItem.ToString())
+            PictureBox2.Load(IO.Path.Combine(Label6.Text, ListBox1.SelectedItem.ToString()))
             DrawPicture()
             DrawPicture2()
         End If

@@ -50,7 +50,10 @@ Module AppHelper
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                    If known.Contains(f) OrElse Not f.Visible Then Continue For
                                    known.Add(f)
-                                   seen.Add(f.Text + ": " + String.Join(" ", AllTexts(f)))
+                                   ' Mono's message box paints its text: it is read from the form's own fields.
+                                   Dim fields = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.DeclaredOnly)
+                                   Dim texts = fields.Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))
+                                   seen.Add(f.Text + ": " + String.Join(" ", texts.Concat(AllTexts(f))))
                                    If answer Is Nothing Then f.Close() Else answer(f)
                                Next
                            End Sub
