@@ -20,6 +20,34 @@ Module AppHelper
         End With
     End Function
 
+    ''' <summary>Form1 with the embedded default config (no dordato.afg left by another test).</summary>
+    Public Function StartDefault(Optional language As Integer = 0) As Form1
+        IO.File.Delete(IO.Path.Combine(Application.StartupPath, "dordato.afg"))
+        Return StartForm1(language)
+    End Function
+
+    ''' <summary>Button1 opens Form2; Ethernet, 127.0.0.1 and the peer's port; Form2's Button1 connects.</summary>
+    Public Sub Connect(f As Form1, p As PrinterPeer)
+        Dim n = p.Connects
+        Dialogs(Sub() f.Button1.PerformClick(), Sub(d)
+                                                      Dim c As Form2 = d
+                                                      c.ComboBox1.SelectedIndex = 0
+                                                      c.TextBox1.Text = "127.0.0.1"
+                                                      c.TextBox2.Text = CStr(p.Port)
+                                                      c.Button1.PerformClick()
+                                                  End Sub)
+        Assert.True(WaitFor(Function() f.isDevConned And p.Connects > n))
+    End Sub
+
+    Public ReadOnly Gb As System.Text.Encoding = System.Text.Encoding.GetEncoding("gb2312")
+
+    ''' <summary>Takes one text data frame off the peer and returns its text.</summary>
+    Public Function DataText(p As PrinterPeer) As String
+        Dim h = p.Take(8)
+        Assert.Equal(New Byte() {69, 84, 1, 0, 0, 0}, h.Take(6))
+        Return Gb.GetString(p.Take(h(6) * 256 + h(7)))
+    End Function
+
     Public Sub Pump(Optional ms As Integer = 100)
         Dim until = DateTime.Now.AddMilliseconds(ms)
         Do
@@ -53,7 +81,7 @@ Module AppHelper
                                    ' Mono's message box paints its text: it is read from the form's own fields.
                                    Dim fields = f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.DeclaredOnly)
                                    Dim texts = fields.Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))
-                                   seen.Add(f.Text + ": " + String.Join(" ", texts.Concat(AllTexts(f))))
+                                   seen.Add(f.Text + ": " + String.Join(" ", texts.Concat(Descendants(f).Select(Function(x) x.Text))))
                                    If answer Is Nothing Then f.Close() Else answer(f)
                                Next
                            End Sub
@@ -64,7 +92,7 @@ Module AppHelper
         Return seen
     End Function
 
-    Public Function AllTexts(c As Control) As IEnumerable(Of String)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x.Text}.Concat(AllTexts(x)))
+    Public Function Descendants(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Descendants(x)))
     End Function
 End Module

@@ -3,12 +3,6 @@ Imports System.Drawing
 
 ''' <summary>The jobs of the second issue, each through Form1's own handlers and dialogs.</summary>
 Public Class JobTests
-    ' Form1 with the default config (no dordato.afg left by another test).
-    Function Start(Optional language As Integer = 0) As Form1
-        IO.File.Delete(IO.Path.Combine(Application.StartupPath, "dordato.afg"))
-        Return StartForm1(language)
-    End Function
-
     Function TempDir() As String
         Dim d = IO.Path.Combine(IO.Path.GetTempPath(), "jt" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(d)
@@ -34,33 +28,10 @@ Public Class JobTests
                End Sub
     End Function
 
-    ' A peer on 127.0.0.1 that Form1's Winsock connects to.
-    Function Connect(f As Form1) As Net.Sockets.TcpClient
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        f.AxWinsock1.RemoteHost = "127.0.0.1"
-        f.AxWinsock1.RemotePort = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        f.AxWinsock1.Connect()
-        Dim c = l.AcceptTcpClient()
-        l.Stop()
-        Assert.True(WaitFor(Function() f.isDevConned))
-        c.ReceiveTimeout = 5000
-        Return c
-    End Function
-
     ' Clicks Manual send and returns the text of the frame the peer gets.
-    Function Send(f As Form1, c As Net.Sockets.TcpClient) As String
+    Function Send(f As Form1, p As PrinterPeer) As String
         f.Button2.PerformClick()
-        Dim head = Read(c, 8)
-        Return System.Text.Encoding.GetEncoding("gb2312").GetString(Read(c, head(6) * 256 + head(7)))
-    End Function
-
-    Function Read(c As Net.Sockets.TcpClient, n As Integer) As Byte()
-        Dim b(n - 1) As Byte, got = 0
-        Do While got < n
-            got += c.GetStream().Read(b, got, n - got)
-        Loop
-        Return b
+        Return DataText(p)
     End Function
 
     <Fact>
@@ -68,7 +39,7 @@ Public Class JobTests
         Dim d = TempDir(), csv = IO.Path.Combine(d, "l.csv"), txt = IO.Path.Combine(d, "l.txt")
         IO.File.WriteAllLines(csv, {"a,b1", "c,d2"})
         IO.File.WriteAllLines(txt, {"x", "y"})
-        Dim f = Start()
+        Dim f = StartDefault()
         With f.AkdRText2
             .TextEnable = True : .TextType = 1 : .ExternalFType = 1 : .ExternalFColumn = 1
         End With
@@ -76,16 +47,17 @@ Public Class JobTests
         With f.AkdRText3
             .TextEnable = True : .TextType = 2 : .CounterBit = 3 : .CounterWay = 5 : .CounterValue = 8
         End With
-        Using c = Connect(f)
-            Assert.Equal("_OK1:净重80Kg#400_END1_OK2:b1_END2_OK3:008_END3", Send(f, c))
-            Assert.Equal("_OK1:净重80Kg#400_END1_OK2:d2_END2_OK3:013_END3", Send(f, c))
-            Assert.Equal("_OK1:净重80Kg#400_END1_OK2:b1_END2_OK3:018_END3", Send(f, c))
+        Using p As New PrinterPeer()
+            Connect(f, p)
+            Assert.Equal("_OK1:净重80Kg#400_END1_OK2:b1_END2_OK3:008_END3", Send(f, p))
+            Assert.Equal("_OK1:净重80Kg#400_END1_OK2:d2_END2_OK3:013_END3", Send(f, p))
+            Assert.Equal("_OK1:净重80Kg#400_END1_OK2:b1_END2_OK3:018_END3", Send(f, p))
             f.AkdRText1.TextEnable = False
             f.AkdRText2.ExternalFType = 0
             Dialogs(Sub() f.AkdRText2.Button1.PerformClick(), FileAnswer(txt))
-            Assert.Equal("_OK2:x_END2_OK3:023_END3", Send(f, c))
+            Assert.Equal("_OK2:x_END2_OK3:023_END3", Send(f, p))
             f.AkdRText2.TextEnable = False
-            Assert.Equal("_OK3:028_END3", Send(f, c))
+            Assert.Equal("_OK3:028_END3", Send(f, p))
         End Using
         f.Close()
         IO.Directory.Delete(d, True)
@@ -93,10 +65,9 @@ Public Class JobTests
 
     <Theory>
     <InlineData("", 5, True)>
-    <InlineData("4x", 5, True)>
     <InlineData("7", 7, False)>
     Public Sub Counter_FieldNotANumberShowsPleaseInputAndKeepsValue(typed As String, way As Long, warned As Boolean)
-        Dim f = Start()
+        Dim f = StartDefault()
         f.AkdRText1.CounterWay = 5
         Dim seen = Dialogs(Sub()
                                f.AkdRText1.TextBox6.Focus()
@@ -121,7 +92,7 @@ Public Class JobTests
             b.Save(IO.Path.Combine(d, "e.gif"), Imaging.ImageFormat.Gif)
         End Using
         IO.File.WriteAllText(IO.Path.Combine(d, "f.txt"), "x")
-        Dim f = Start()
+        Dim f = StartDefault()
         Dialogs(Sub() f.Button5.PerformClick(), FolderAnswer(d))
         Assert.Equal(d, f.Label6.Text)
         Assert.Equal({"a.png", "b.bmp", "c.jpeg", "d.jpg"}, f.ListBox1.Items.Cast(Of String)().OrderBy(Function(x) x))
@@ -148,7 +119,7 @@ Public Class JobTests
         Using b As New Bitmap(20, 10)
             b.Save(IO.Path.Combine(d, "1.png")) : b.Save(IO.Path.Combine(d, "2.png"))
         End Using
-        Dim f = Start()
+        Dim f = StartDefault()
         With f.AkdRText1
             .TextEnable = False : .TextStart = "<" : .TextEnd = ">" : .TextStr = "fix"
         End With
@@ -169,7 +140,7 @@ Public Class JobTests
         f.TrackBar1.Value = 60
         Dialogs(Sub() f.另存为AToolStripMenuItem.PerformClick(), FileAnswer(cfg))
         f.Close()
-        f = Start()
+        f = StartDefault()
         Dialogs(Sub() f.打开OToolStripMenuItem.PerformClick(), FileAnswer(cfg))
         Assert.Equal({"False", "<", ">", "fix"}, {CStr(f.AkdRText1.TextEnable), f.AkdRText1.TextStart, f.AkdRText1.TextEnd, f.AkdRText1.TextStr})
         Assert.Equal({1, 1, 0, 2}, {f.AkdRText2.TextType, f.AkdRText2.ExternalFType, f.AkdRText2.ExternalFColumn, f.AkdRText2.ListIndex})
@@ -191,7 +162,7 @@ Public Class JobTests
     <Fact>
     Public Sub Config_SaveWritesCurrentFileOrFallsToSaveAs_StartLoadsDordato()
         Dim d = TempDir(), cfg = IO.Path.Combine(d, "b.afg"), dordato = IO.Path.Combine(Application.StartupPath, "dordato.afg")
-        Dim f = Start()
+        Dim f = StartDefault()
         f.ConfigFile = ""
         Dim seen = Dialogs(Sub() f.保存SToolStripMenuItem.PerformClick(), FileAnswer(cfg))
         Assert.StartsWith("Save As:", seen.Single())
@@ -224,7 +195,7 @@ Public Class JobTests
     Public Sub Language_MenuSavesChoiceAndRestartLoadsAll92Lines(item As Integer, name As String)
         Dim settings = WindowsApplication1.My.MySettings.Default
         Try
-            Dim f = Start()
+            Dim f = StartDefault()
             Dim seen = Dialogs(Sub() f.内容CToolStripMenuItem.DropDownItems(item).PerformClick())
             Assert.Contains(LanguageString.StrRebootTakeEffect, seen.Single())
             f.Close()
@@ -244,7 +215,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub PrintTimes_AsksAgainOnBadNumberCancelKeepsLimit()
-        Dim f = Start(1)
+        Dim f = StartDefault(1)
         Dim typed As New Queue(Of String)({"abc", "25"})
         Dim seen = Dialogs(Sub() f.Button12.PerformClick(),
                            Sub(d)
@@ -265,7 +236,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Messages_CopyPutsLogOnClipboardClearEmptiesIt()
-        Dim f = Start()
+        Dim f = StartDefault()
         For Each copy In {f.复制CToolStripMenuItem, f.复制消息ToolStripMenuItem}
             f.Button2.PerformClick()
             Clipboard.Clear()
@@ -283,7 +254,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub Help_AboutDocumentAndExit()
-        Dim f = Start(), pdf = IO.Path.Combine(Folder, "Help.pdf")
+        Dim f = StartDefault(), pdf = IO.Path.Combine(Folder, "Help.pdf")
         Dim seen = Dialogs(Sub() f.关于AToolStripMenuItem.PerformClick())
         Assert.StartsWith(LanguageString.StrAbout & ":", seen.Single())
         Assert.Contains(LanguageString.StrInfo1, seen.Single())

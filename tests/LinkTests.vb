@@ -6,27 +6,6 @@ Imports WindowsApplication1
 ''' against a PrinterPeer on 127.0.0.1.
 ''' </summary>
 Public Class LinkTests
-    Shared ReadOnly Gb As System.Text.Encoding = System.Text.Encoding.GetEncoding("gb2312")
-
-    ' Form1 as the program starts it, with the embedded default config.
-    Private Function Start() As Form1
-        IO.File.Delete(IO.Path.Combine(Application.StartupPath, "dordato.afg"))
-        Return StartForm1(1)
-    End Function
-
-    ' Button1 opens Form2; Ethernet, 127.0.0.1 and the peer's port; Form2's Button1 connects.
-    Private Sub Connect(f As Form1, p As PrinterPeer)
-        Dim n = p.Connects
-        Dialogs(Sub() f.Button1.PerformClick(), Sub(d)
-                                                      Dim c As Form2 = d
-                                                      c.ComboBox1.SelectedIndex = 0
-                                                      c.TextBox1.Text = "127.0.0.1"
-                                                      c.TextBox2.Text = CStr(p.Port)
-                                                      c.Button1.PerformClick()
-                                                  End Sub)
-        Assert.True(WaitFor(Function() f.isDevConned And p.Connects > n))
-    End Sub
-
     Private Sub Finish(f As Form1, p As PrinterPeer)
         f.AxWinsock1.Close()
         f.Close()
@@ -45,19 +24,8 @@ Public Class LinkTests
         Return m
     End Function
 
-    ' Takes one text data frame off the peer and returns its text.
-    Private Function DataText(p As PrinterPeer) As String
-        Dim h = p.Take(8)
-        Assert.Equal(New Byte() {69, 84, 1, 0, 0, 0}, h.Take(6))
-        Return Gb.GetString(p.Take(h(6) * 256 + h(7)))
-    End Function
-
     Private Function Logged(f As Form1, s As String) As Integer
         Return f.RichTextBox1.Lines.Count(Function(l) l.EndsWith(" " & s))
-    End Function
-
-    Private Function Descendants(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Descendants(x)))
     End Function
 
     Private Function Warned(click As Action) As String
@@ -66,7 +34,7 @@ Public Class LinkTests
 
     <Fact>
     Public Sub Connect_Disconnect_AndPrinterGone()
-        Dim f = Start()
+        Dim f = StartDefault(1)
         Dim p As New PrinterPeer()
         Connect(f, p)
         Assert.Equal(StrConnected, f.Label1.Text)
@@ -87,7 +55,7 @@ Public Class LinkTests
 
     <Fact>
     Public Sub PageStates_ShowPageInkCounter_AndShortMessagesChangeNoInk()
-        Dim f = Start()
+        Dim f = StartDefault(1)
         Dim p As New PrinterPeer()
         Connect(f, p)
         p.Send(Page(5))
@@ -125,7 +93,7 @@ Public Class LinkTests
 
     <Fact>
     Public Sub Commands_SentOnlyFromTheirPages()
-        Dim f = Start()
+        Dim f = StartDefault(1)
         Dim p As New PrinterPeer()
         Connect(f, p)
         Dim sent = 0
@@ -148,7 +116,7 @@ Public Class LinkTests
 
     <Fact>
     Public Sub FileList_Form3ShowsNames_OpenSendsTheSelected()
-        Dim f = Start()
+        Dim f = StartDefault(1)
         Dim p As New PrinterPeer()
         Connect(f, p)
         p.Send(Page(4))
@@ -171,7 +139,7 @@ Public Class LinkTests
 
     <Fact>
     Public Sub ManualSend_EnabledBlocksInOrder_CountedAndAcknowledged()
-        Dim f = Start()
+        Dim f = StartDefault(1)
         f.Button2.PerformClick()
         Assert.Equal(1, Logged(f, StrDevNotConnect))
         Assert.Equal("0", f.Label5.Text)
@@ -205,7 +173,7 @@ Public Class LinkTests
         ' A config naming the picture folder, loaded through File > Open.
         Dim cfg = IO.Path.Combine(dir, "pictures.afg")
         IO.File.WriteAllText(cfg, "[Content]" & vbCrLf & "Image_Enable=True" & vbCrLf & "Image_Path=" & dir & vbCrLf)
-        Dim f = Start()
+        Dim f = StartDefault(1)
         f.OpenFileDialog1.InitialDirectory = dir
         Dialogs(Sub() f.打开OToolStripMenuItem.PerformClick(), Sub(d)
                                                                   Dim all = Descendants(d)
@@ -239,7 +207,7 @@ Public Class LinkTests
 
     <Fact>
     Public Sub TimedSend_OnlyWhilePrinting_UntilStopOrPageLeft()
-        Dim f = Start()
+        Dim f = StartDefault(1)
         Dim p As New PrinterPeer()
         Connect(f, p)
         f.ComboBox1.SelectedIndex = 1
@@ -276,7 +244,7 @@ Public Class LinkTests
 
     <Fact>
     Public Sub PerCycleSend_EachCycleBringsTheNext_UntilStopped()
-        Dim f = Start()
+        Dim f = StartDefault(1)
         Dim p As New PrinterPeer()
         Connect(f, p)
         f.ComboBox1.SelectedIndex = 2
@@ -305,7 +273,7 @@ Public Class LinkTests
 
     <Fact>
     Public Sub PrintLimit_PausesInsteadOfSendingMore()
-        Dim f = Start()
+        Dim f = StartDefault(1)
         Dim p As New PrinterPeer()
         Connect(f, p)
         Dialogs(Sub() f.Button12.PerformClick(), Sub(d)
@@ -329,7 +297,7 @@ Public Class LinkTests
 
     <Fact>
     Public Sub Serial_PortThatWillNotOpen_ShowsErrorAndRefusesSends()
-        Dim f = Start()
+        Dim f = StartDefault(1)
         Dim port = IO.Path.Combine(IO.Path.GetTempPath(), "no-such-port")
         Dim err = ""
         Try
