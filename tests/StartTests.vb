@@ -6,8 +6,7 @@ Public Class StartTests
     <InlineData(1, "Connect printer")>
     Public Sub Start_LoadsLanguageAndWritesEmbeddedConfig(language As Integer, button1 As String)
         Dim config = IO.Path.Combine(Application.StartupPath, "dordato.afg")
-        IO.File.Delete(config)
-        Dim f = StartForm1(language)
+        Dim f = StartDefault(language)
         Assert.Equal(button1, f.Button1.Text)
         Assert.True(IO.File.Exists(config))
         Assert.Contains("Text1_Text=净重80Kg#400", IO.File.ReadAllText(config))
