@@ -4,6 +4,7 @@ Public Class Form1
 
     Public demoPage As PANDA_UIPAGE
     Public sendTypeData As Boolean      '发送类型 True 数据 False 命令
+    Dim sendPacksLeft As Long      ' packets of split data sends whose SendComplete counts no print
 
     ''' <summary>
     ''' Eight ink slots, P1 to P8, bound to the chart by position.
@@ -462,6 +463,7 @@ Public Class Form1
                         End If
                     Next
                 Next
+                x.Dispose()
                 ' A single packet holds an 8-byte text header, the text, an 8-byte image header
                 ' and the image, and must total 1024 bytes or fewer. For example, 20 text bytes
                 ' and 625 image bytes give 661, which is sent as one packet.
@@ -528,6 +530,7 @@ Public Class Form1
                 DemoTxBuff(15 + LenB) = intPicHeight Mod 256
                 Array.Copy(ImgData, 0, DemoTxBuff, 16 + LenB, LenB_First)
                 sendTypeData = True
+                sendPacksLeft = sendPacksLeft + PackNum - 1
                 AxWinsock1.SendData(DemoTxBuff)
 
                 Dim SentStamp As Long
@@ -565,6 +568,7 @@ Public Class Form1
                     SerialPort1.Write(BText, 0, LenB)
                 Catch ex As Exception
                     Demo_Rtxt_Print(0, LanguageString.StrDataSendFail)
+                    Exit Sub
                 End Try
 
                 Demo_Rtxt_Print(2, LanguageString.StrDataSented)
@@ -782,7 +786,7 @@ Public Class Form1
     ''' and then sends the 64 blocks. The largest sum is 1024*254, which fits in UInteger.
     ''' </summary>
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
-        If isDevConned Then
+        If isDevConned And isEthernetConn Then
             Dim BufferA(65535) As Byte
             Dim n, m As Long
             Dim ck As UInteger
@@ -818,11 +822,14 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Fires once for each completed SendData. Only data sends raise the count.
+    ''' Fires once for each completed SendData. Only data sends raise the count, a split picture
+    ''' send once, at its last packet.
     ''' </summary>
     Private Sub AxWinsock1_SendComplete(sender As Object, e As EventArgs) Handles AxWinsock1.SendComplete
         If Not sendTypeData Then
             Demo_Rtxt_Print(2, LanguageString.StrCommandSented)
+        ElseIf sendPacksLeft > 0 Then
+            sendPacksLeft = sendPacksLeft - 1
         Else
             Demo_Rtxt_Print(2, LanguageString.StrDataSented)
             SentCount = SentCount + 1
@@ -1230,7 +1237,10 @@ Public Class Form1
 
         Dim g As Graphics = Graphics.FromImage(tempImage)
         g.DrawImage(PictureBox2.Image, New Rectangle(srcx, srcY, DrawWidth, DrawHeight), New Rectangle(0, 0, PictureBox2.Image.Width, PictureBox2.Image.Height), GraphicsUnit.Pixel)
+        g.Dispose()
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = tempImage
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     ''' <summary>
@@ -1252,7 +1262,10 @@ Public Class Form1
 
         Dim g As Graphics = Graphics.FromImage(tempImage)
         g.DrawImage(PictureBox2.Image, New Rectangle(0, 0, intPicWidth, intPicHeight), New Rectangle(0, 0, PictureBox2.Image.Width, PictureBox2.Image.Height), GraphicsUnit.Pixel)
+        g.Dispose()
+        Dim oldImage As Image = PictureBox3.Image
         PictureBox3.Image = tempImage
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     ''' <summary>

@@ -201,6 +201,9 @@ Public Class LinkTests
         Next
         Pump(200)
         Assert.Equal(0, p.Count())
+        ' Each picture counts once, however many packets it took.
+        Assert.Equal("4", f.Label5.Text)
+        Assert.Equal(4, Logged(f, StrDataSented))
         Finish(f, p)
         IO.Directory.Delete(dir, True)
     End Sub
@@ -326,6 +329,13 @@ Public Class LinkTests
         Assert.Equal(StrNotConnected, f.Label1.Text)
         f.Button2.PerformClick()
         Assert.Equal(1, Logged(f, StrDevNotConnect))
+        ' The port is gone while Form1 still counts it open (Timer1 has not polled): the failed
+        ' write is neither logged as sent nor counted.
+        f.isDevConned = True
+        f.Button2.PerformClick()
+        Assert.Equal(1, Logged(f, StrDataSendFail))
+        Assert.Equal(0, Logged(f, StrDataSented))
+        Assert.Equal("0", f.Label5.Text)
         f.ComboBox1.SelectedIndex = 2
         Assert.Contains(StrWarning2, Warned(Sub() f.Button4.PerformClick()))
         f.Close()
