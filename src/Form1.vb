@@ -844,11 +844,11 @@ Public Class Form1
         ' The first byte selects the message kind, matching PANDA_REMOTE_MSSG: 0 is page state, 2
         ' is file list, 3 is open ack and 5 is data ack. For state messages, byte 1 is a
         ' PANDA_UIPAGE value.
-        If temp(0) = 0 Then        '喷印机状态
+        If temp(0) = PANDA_REMOTE_MSSG.RM_UIPAGE Then        '喷印机状态
             If temp.Length < 2 Then Exit Sub
             ' Entering print resets SentCount and, depending on the send mode, starts timed
             ' sending if it is not already running, or starts per-cycle sending if it is idle.
-            If temp(1) = 2 Then
+            If temp(1) = PANDA_UIPAGE.PAGE_PRINT Then
                 demoPage = PANDA_UIPAGE.PAGE_PRINT
                 Label3.Text = LanguageString.StrInPringting
                 Label3.ForeColor = Color.Red
@@ -870,11 +870,11 @@ Public Class Form1
                     End If
                 End If
                 Exit Sub
-            ElseIf temp(1) = 3 Then
+            ElseIf temp(1) = PANDA_UIPAGE.PAGE_PRINT_COMP Then
                 demoPage = PANDA_UIPAGE.PAGE_PRINT
                 Demo_Get_PrintInk_messg(temp)
                 Exit Sub
-            ElseIf temp(1) = 1 Then
+            ElseIf temp(1) = PANDA_UIPAGE.PAGE_PRINT_PAUSE Then
                 ' Leaving the print state on pause, edit or main stops both automatic modes so no
                 ' data is sent outside printing.
                 demoPage = PANDA_UIPAGE.PAGE_PRINT_PAUSE
@@ -886,7 +886,7 @@ Public Class Form1
                 Timer2.Enabled = False
                 Demo_Stop_Auto_Send()
                 Exit Sub
-            ElseIf temp(1) = 4 Then
+            ElseIf temp(1) = PANDA_UIPAGE.PAGE_EDIT Then
                 demoPage = PANDA_UIPAGE.PAGE_EDIT
                 Label3.Text = LanguageString.StrEditPage
                 Label3.ForeColor = Color.Red
@@ -896,7 +896,7 @@ Public Class Form1
                 Timer2.Enabled = False
                 Demo_Stop_Auto_Send()
                 Exit Sub
-            ElseIf temp(1) = 5 Then
+            ElseIf temp(1) = PANDA_UIPAGE.PAGE_MAIN Then
                 demoPage = PANDA_UIPAGE.PAGE_MAIN
                 Label3.Text = LanguageString.StrMainPage
                 Label3.ForeColor = Color.Red
@@ -907,7 +907,7 @@ Public Class Form1
                 Demo_Stop_Auto_Send()
                 Exit Sub
             End If
-        ElseIf temp(0) = 2 Then       '文件列表
+        ElseIf temp(0) = PANDA_REMOTE_MSSG.RM_FILE_LIST Then       '文件列表
             Dim TempStr As String
             ' The text starts after the type byte and spans Length-1 bytes. Trailing NUL padding
             ' is then trimmed.
@@ -915,10 +915,10 @@ Public Class Form1
             Form3.SetListData(TempStr)
             Form3.ShowDialog()
             Exit Sub
-        ElseIf temp(0) = 3 Then
+        ElseIf temp(0) = PANDA_REMOTE_MSSG.RM_OPEN_ACK Then
             Demo_Rtxt_Print(1, LanguageString.StrFileOpenSuccess)
             Exit Sub
-        ElseIf temp(0) = 5 Then
+        ElseIf temp(0) = PANDA_REMOTE_MSSG.RM_DATA_ACK Then
             Demo_Rtxt_Print(1, LanguageString.StrDataUpdated)
             Exit Sub
         End If
