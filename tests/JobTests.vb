@@ -1,7 +1,7 @@
 Imports WindowsApplication1
 Imports System.Drawing
 
-''' <summary>The jobs of the second issue, each through Form1's own handlers and dialogs.</summary>
+''' <summary>The jobs off the link: texts, counters, configs, pictures, languages, print times, messages, help and exit, each through Form1's own handlers and dialogs.</summary>
 Public Class JobTests
     Function TempDir() As String
         Dim d = IO.Path.Combine(IO.Path.GetTempPath(), "jt" & Guid.NewGuid().ToString("N"))
